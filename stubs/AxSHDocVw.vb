@@ -23,7 +23,7 @@ Namespace Global.AxSHDocVw
             Dim page As String
             Try
                 page = System.IO.File.ReadAllText(file, System.Text.Encoding.GetEncoding("Shift-JIS"))
-            Catch ex As Exception
+            Catch
                 RaiseEvent NavigateError(Me, New DWebBrowserEvents2_NavigateErrorEvent())
                 Return
             End Try
@@ -35,6 +35,7 @@ Namespace Global.AxSHDocVw
                 Dim link As New LinkLabel() With {.Text = href.Groups(1).Value, .Dock = DockStyle.Top}
                 AddHandler link.LinkClicked, Sub() Navigate(target)
                 Controls.Add(link)
+                link.BringToFront()
             Next
             RaiseEvent NavigateComplete2(Me, New DWebBrowserEvents2_NavigateComplete2Event("file:///" & file.Replace("\", "/")))
             RaiseEvent DocumentComplete(Me, New DWebBrowserEvents2_DocumentCompleteEvent())
