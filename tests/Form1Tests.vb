@@ -98,24 +98,25 @@ Public Class Form1Tests
             Assert.Equal(Top, form.path.Text)
             Assert.Equal("音声案内モード", form.modebutton.Text)
             Assert.True(form.Input.ReadOnly)
-
-            form.Input.Text = NextPage
-            Press(form, Keys.Enter)
-            Pump(Function() False, 1)
-            Assert.Equal(Top, form.path.Text)
+            AssertKeysDoNothing(form)
         End Using
     End Sub
 
     <Fact>
     Public Sub KeysDoNothingInGuideMode()
         Using form As Form1 = Start()
-            form.Input.Text = NextPage
-            Press(form, Keys.Enter)
-            Press(form, Keys.NumPad5)
-            Pump(Function() False, 1)
-            Assert.Equal(Top, form.path.Text)
-            Assert.Equal(NextPage, form.Input.Text)
-            Assert.Equal("音声案内モード", form.modebutton.Text)
+            AssertKeysDoNothing(form)
         End Using
+    End Sub
+
+    ' In 音声案内モード, Enter and NumPad5 open nothing and change no mode.
+    Private Sub AssertKeysDoNothing(ByVal form As Form1)
+        form.Input.Text = NextPage
+        Press(form, Keys.Enter)
+        Press(form, Keys.NumPad5)
+        Pump(Function() False, 1)
+        Assert.Equal(Top, form.path.Text)
+        Assert.Equal(NextPage, form.Input.Text)
+        Assert.Equal("音声案内モード", form.modebutton.Text)
     End Sub
 End Class
