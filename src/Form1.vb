@@ -51,7 +51,13 @@ Public Class Form1
 
         ' Pages are read as Shift-JIS.
         Encode = System.Text.Encoding.GetEncoding("Shift-JIS")
-        Reader = New System.IO.StreamReader(path.Text, Encode)
+        Try
+            Reader = New System.IO.StreamReader(path.Text, Encode)
+        Catch
+            ' A web page is no local file to read, so it leaves Dname empty.
+            Dname.Clear()
+            Exit Sub
+        End Try
         Dname.Text = Reader.ReadToEnd
         Dname.Text = Dname.Text.Replace("<!--", "")
         Dname.Text = Dname.Text.Replace(">", "　　　　　　　　　　　　　　　")

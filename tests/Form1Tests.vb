@@ -85,6 +85,12 @@ Public Class Form1Tests
             Assert.Equal("音声案内モード", form.modebutton.Text)
             Assert.Equal("", form.Input.Text)
             Assert.True(form.Input.ReadOnly)
+
+            ' A typed web address completes in IE; the stand-in opens local pages alone, so its event is raised here.
+            Dim web As New AxSHDocVw.DWebBrowserEvents2_NavigateComplete2Event("http://www.example.com/")
+            GetType(Form1).GetMethod("WebBrowser_NavigateComplete2", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {form.WebBrowser, web})
+            Assert.Equal("http:\\www.example.com\", form.path.Text)
+            Assert.Equal("", form.Dname.Text)
         End Using
     End Sub
 
